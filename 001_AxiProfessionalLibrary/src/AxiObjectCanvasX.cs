@@ -1,6 +1,7 @@
 namespace AxiProfessionalLibrary
 {
   using System;
+  using System.ComponentModel;
   using System.Runtime.InteropServices;
 
   using System.Windows.Forms;
@@ -524,6 +525,269 @@ namespace AxiProfessionalLibrary
       // Create an EventArgs object 
       IiObjectCanvasXEvents_OnMouseMoveObjectEvent eventArgs = new IiObjectCanvasXEvents_OnMouseMoveObjectEvent(handle, shift, x, y);
       this.parent.RaiseOnOnMouseMoveObject(this.parent, eventArgs);
+    }
+  }
+  //--------------------------------------------------------
+  public delegate void IiObjectCanvasXEvents_OnMouseDownEventHandler(object sender, IiObjectCanvasXEvents_OnMouseDownEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseMoveEventHandler(object sender, IiObjectCanvasXEvents_OnMouseMoveEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseUpEventHandler(object sender, IiObjectCanvasXEvents_OnMouseUpEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseDownDisplayEventHandler(object sender, IiObjectCanvasXEvents_OnMouseDownDisplayEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseMoveDisplayEventHandler(object sender, IiObjectCanvasXEvents_OnMouseMoveDisplayEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseUpDisplayEventHandler(object sender, IiObjectCanvasXEvents_OnMouseUpDisplayEvent e);
+  public delegate void IiObjectCanvasXEvents_OnClickObjectEventHandler(object sender, IiObjectCanvasXEvents_OnClickObjectEvent e);
+  public delegate void IiObjectCanvasXEvents_OnNewOPCDataEventHandler(object sender, IiObjectCanvasXEvents_OnNewOPCDataEvent e);
+  public delegate void IiObjectCanvasXEvents_OnBeforeNewOPCDataEventHandler(object sender, IiObjectCanvasXEvents_OnBeforeNewOPCDataEvent e);
+  public delegate void IiObjectCanvasXEvents_OnKeyPressEventHandler(object sender, IiObjectCanvasXEvents_OnKeyPressEvent e);
+  public delegate void IiObjectCanvasXEvents_OnKeyDownEventHandler(object sender, IiObjectCanvasXEvents_OnKeyDownEvent e);
+  public delegate void IiObjectCanvasXEvents_OnKeyUpEventHandler(object sender, IiObjectCanvasXEvents_OnKeyUpEvent e);
+  public delegate void IiObjectCanvasXEvents_OnDblClickObjectEventHandler(object sender, IiObjectCanvasXEvents_OnDblClickObjectEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseDownObjectEventHandler(object sender, IiObjectCanvasXEvents_OnMouseDownObjectEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseUpObjectEventHandler(object sender, IiObjectCanvasXEvents_OnMouseUpObjectEvent e);
+  public delegate void IiObjectCanvasXEvents_OnMouseMoveObjectEventHandler(object sender, IiObjectCanvasXEvents_OnMouseMoveObjectEvent e);
+  //--------------------------------------------------------
+
+  /// <summary>
+  /// Windows Forms wrapper for the object canvas ActiveX control. The control's events come back
+  /// through AxiObjectCanvasXEventMulticaster into the RaiseOnOn... methods and out as the .NET events
+  /// below. The CLSID here must match the GUID string passed to the base constructor.
+  /// </summary>
+  [DefaultEvent("OnClick"), ClsidAttribute("{8c3e5d70-4a1b-4f2e-9d6c-2b7a0e5f1c93}"), DesignTimeVisible(true)]
+  public class AxiObjectCanvasX : AxHost
+  {
+    /// <summary>
+    /// Null until AttachInterfaces succeeds.
+    /// </summary>
+    private iProfessionalLibrary.IiObjectCanvasX ocx;
+
+    /// <summary>
+    /// Kept in a field so it stays alive for as long as the connection point holds it.
+    /// </summary>
+    private AxiObjectCanvasXEventMulticaster eventMulticaster;
+
+    /// <summary>
+    /// Held so DetachSink can disconnect the same connection point that CreateSink opened.
+    /// </summary>
+    private ConnectionPointCookie cookie;
+
+    public AxiObjectCanvasX() : base("8c3e5d70-4a1b-4f2e-9d6c-2b7a0e5f1c93")
+    {
+    }
+    public new event EventHandler OnClick;
+    public event EventHandler OnDblClick;
+    public new event IiObjectCanvasXEvents_OnMouseDownEventHandler OnMouseDown;
+    public new event IiObjectCanvasXEvents_OnMouseMoveEventHandler OnMouseMove;
+    public new event IiObjectCanvasXEvents_OnMouseUpEventHandler OnMouseUp;
+    public event IiObjectCanvasXEvents_OnMouseDownDisplayEventHandler OnMouseDownDisplay;
+    public event IiObjectCanvasXEvents_OnMouseMoveDisplayEventHandler OnMouseMoveDisplay;
+    public event IiObjectCanvasXEvents_OnMouseUpDisplayEventHandler OnMouseUpDisplay;
+    public event IiObjectCanvasXEvents_OnClickObjectEventHandler OnClickObject;
+    public event IiObjectCanvasXEvents_OnNewOPCDataEventHandler OnNewOPCData;
+    public event IiObjectCanvasXEvents_OnBeforeNewOPCDataEventHandler OnBeforeNewOPCData;
+    public new event IiObjectCanvasXEvents_OnKeyPressEventHandler OnKeyPress;
+    public new event IiObjectCanvasXEvents_OnKeyDownEventHandler OnKeyDown;
+    public new event IiObjectCanvasXEvents_OnKeyUpEventHandler OnKeyUp;
+    public event IiObjectCanvasXEvents_OnDblClickObjectEventHandler OnDblClickObject;
+    public event IiObjectCanvasXEvents_OnMouseDownObjectEventHandler OnMouseDownObject;
+    public event IiObjectCanvasXEvents_OnMouseUpObjectEventHandler OnMouseUpObject;
+    public event IiObjectCanvasXEvents_OnMouseMoveObjectEventHandler OnMouseMoveObject;
+    /// <summary>
+    /// AxHost calls this once the control exists; a failure to connect is swallowed, so the control
+    /// still works but none of the events above fire.
+    /// </summary>
+    protected override void CreateSink()
+    {
+      try
+      {
+        this.eventMulticaster = new AxiObjectCanvasXEventMulticaster(this);
+        this.cookie = new ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(iProfessionalLibrary.IiObjectCanvasXEvents));
+      }
+      catch (Exception)
+      {
+      }
+    }
+
+    protected override void DetachSink()
+    {
+      try
+      {
+        this.cookie.Disconnect();
+      }
+      catch (Exception)
+      {
+      }
+    }
+
+    protected override void AttachInterfaces()
+    {
+      try
+      {
+        this.ocx = (iProfessionalLibrary.IiObjectCanvasX) base.GetOcx();
+      }
+      catch (Exception)
+      {
+      }
+    }
+
+    internal void RaiseOnOnClick(object sender, EventArgs e)
+    {
+      EventHandler handler = this.OnClick;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnDblClick(object sender, EventArgs e)
+    {
+      EventHandler handler = this.OnDblClick;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseDown(object sender, IiObjectCanvasXEvents_OnMouseDownEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseDownEventHandler handler = this.OnMouseDown;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseMove(object sender, IiObjectCanvasXEvents_OnMouseMoveEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseMoveEventHandler handler = this.OnMouseMove;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseUp(object sender, IiObjectCanvasXEvents_OnMouseUpEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseUpEventHandler handler = this.OnMouseUp;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseDownDisplay(object sender, IiObjectCanvasXEvents_OnMouseDownDisplayEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseDownDisplayEventHandler handler = this.OnMouseDownDisplay;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseMoveDisplay(object sender, IiObjectCanvasXEvents_OnMouseMoveDisplayEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseMoveDisplayEventHandler handler = this.OnMouseMoveDisplay;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseUpDisplay(object sender, IiObjectCanvasXEvents_OnMouseUpDisplayEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseUpDisplayEventHandler handler = this.OnMouseUpDisplay;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnClickObject(object sender, IiObjectCanvasXEvents_OnClickObjectEvent e)
+    {
+      IiObjectCanvasXEvents_OnClickObjectEventHandler handler = this.OnClickObject;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnNewOPCData(object sender, IiObjectCanvasXEvents_OnNewOPCDataEvent e)
+    {
+      IiObjectCanvasXEvents_OnNewOPCDataEventHandler handler = this.OnNewOPCData;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnBeforeNewOPCData(object sender, IiObjectCanvasXEvents_OnBeforeNewOPCDataEvent e)
+    {
+      IiObjectCanvasXEvents_OnBeforeNewOPCDataEventHandler handler = this.OnBeforeNewOPCData;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnKeyPress(object sender, IiObjectCanvasXEvents_OnKeyPressEvent e)
+    {
+      IiObjectCanvasXEvents_OnKeyPressEventHandler handler = this.OnKeyPress;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnKeyDown(object sender, IiObjectCanvasXEvents_OnKeyDownEvent e)
+    {
+      IiObjectCanvasXEvents_OnKeyDownEventHandler handler = this.OnKeyDown;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnKeyUp(object sender, IiObjectCanvasXEvents_OnKeyUpEvent e)
+    {
+      IiObjectCanvasXEvents_OnKeyUpEventHandler handler = this.OnKeyUp;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnDblClickObject(object sender, IiObjectCanvasXEvents_OnDblClickObjectEvent e)
+    {
+      IiObjectCanvasXEvents_OnDblClickObjectEventHandler handler = this.OnDblClickObject;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseDownObject(object sender, IiObjectCanvasXEvents_OnMouseDownObjectEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseDownObjectEventHandler handler = this.OnMouseDownObject;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseUpObject(object sender, IiObjectCanvasXEvents_OnMouseUpObjectEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseUpObjectEventHandler handler = this.OnMouseUpObject;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
+    }
+
+    internal void RaiseOnOnMouseMoveObject(object sender, IiObjectCanvasXEvents_OnMouseMoveObjectEvent e)
+    {
+      IiObjectCanvasXEvents_OnMouseMoveObjectEventHandler handler = this.OnMouseMoveObject;
+      if (handler != null)
+      {
+        handler(sender, e);
+      }
     }
   }
 }
