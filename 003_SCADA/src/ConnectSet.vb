@@ -157,7 +157,7 @@ Public Class ConnectSet
         
     End Sub
 
-    Private Sub cboCommPorts_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cboCommPorts_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboCommPorts.SelectedIndexChanged
 
         ' Either language's Refresh text matches.
         If cboCommPorts.Text = "刷新" Or cboCommPorts.Text = "Refresh" Then

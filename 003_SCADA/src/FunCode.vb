@@ -56,7 +56,7 @@ Public Class FunCode
 
     Private Sub DataGridView1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         Dim FunCodeType As Byte
-        If e.ColumnIndex = 2 And e.RowIndex <> -1 Then
+        If e.ColumnIndex = Column8.Index And e.RowIndex <> -1 Then
             groupIndex = cmbfuncode2.SelectedIndex
             ' At index 2 of the first box, a selection past the first moves up one group. For
             ' example, index 1 maps to group 2.

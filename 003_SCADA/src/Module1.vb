@@ -163,7 +163,7 @@ Module Module1
     ''' frame, so send it before building the next one.
     ''' </summary>
     Public Function SendCommandPack(ByVal address As Byte, ByVal cmd As Byte, ByVal funcodeH As Byte, ByVal funcodeL As Byte, ByVal paraNum As Integer)
-        sendByte(0) = Hex(address)
+        sendByte(0) = address
         '************写功能码*****************
         If cmd = &H1 Then
             ' cmd 1 gives function 03 (read) and cmd 2 gives 06 (write). Any other cmd leaves byte

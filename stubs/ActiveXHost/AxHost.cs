@@ -28,7 +28,7 @@ namespace AxiProfessionalLibrary
 
         public delegate void AboutBoxDelegate();
 
-        protected AboutBoxDelegate AboutBox { get; private set; }
+        private AboutBoxDelegate aboutBoxDelegate;
 
         /// <summary>Designers assign the saved control state; the stand-in keeps it as it is.</summary>
         [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
@@ -42,7 +42,7 @@ namespace AxiProfessionalLibrary
 
         protected void SetAboutBoxDelegate(AboutBoxDelegate d)
         {
-            AboutBox = d;
+            aboutBoxDelegate = d;
         }
 
         public void BeginInit()

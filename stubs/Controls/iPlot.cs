@@ -37,6 +37,12 @@ namespace iPlotLibrary
 
         public string Name { get; set; }
 
+        public int Count => X.Count;
+
+        public double GetX(int index) => X[index];
+
+        public double GetY(int index) => Y[index];
+
         public void AddXY(double x, double y)
         {
             X.Add(x);
