@@ -127,7 +127,12 @@ Public Module Helpers
         connect.Show()
         connect.cboCommPorts.Text = drive.Port
         connect.CobComAdress.Text = address
-        connect.BtnConnect.PerformClick()
+        ' A user clicks Connect again when a first try is refused.
+        For attempt As Integer = 1 To 3
+            connect.BtnConnect.PerformClick()
+            If Pump(Function() ConnectBit, 3000) OrElse address <> "1" Then Exit For
+            Pump(Function() connect.BtnConnect.Enabled, 2000)
+        Next
         Pump(Function() connect.IsDisposed OrElse connect.BtnConnect.Enabled, 3000)
     End Sub
 End Module
