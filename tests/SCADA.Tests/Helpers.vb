@@ -30,11 +30,22 @@ Public Module Helpers
                      Catch ex As Exception
                          failure = ex
                      Finally
+                         CloseAll()
                          done.Set()
                      End Try
                  End Sub)
         done.Wait()
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Disposes the screens' default instances, so that no form of one test takes the next one's replies.</summary>
+    Public Sub CloseAll()
+        Global.SCADA.My.MyProject.Forms.Form1 = Nothing
+        Global.SCADA.My.MyProject.Forms.RemoteControl = Nothing
+        Global.SCADA.My.MyProject.Forms.FunCode = Nothing
+        Global.SCADA.My.MyProject.Forms.Plot = Nothing
+        Global.SCADA.My.MyProject.Forms.ConnectSet = Nothing
+        Application.DoEvents()
     End Sub
 
     ''' <summary>Lets the forms work until the condition holds or the time runs out.</summary>
@@ -84,8 +95,9 @@ Public Module Helpers
         Public ReadOnly Port As String
         Public ReadOnly LogFile As String = Path.GetTempFileName()
 
+        Private Shared number As Integer = 90
+
         Public Sub New(ParamArray options() As String)
-            Static number As Integer = 90
             number += 1
             Port = "/dev/ttyUSB" & number
             Dim info As New ProcessStartInfo(Path.Combine(Root, "stubs/CM530Drive/drive.sh"), Port & " --log " & LogFile & " " & String.Join(" ", options)) With {.UseShellExecute = False}
@@ -127,12 +139,8 @@ Public Module Helpers
         connect.Show()
         connect.cboCommPorts.Text = drive.Port
         connect.CobComAdress.Text = address
-        ' A user clicks Connect again when a first try is refused.
-        For attempt As Integer = 1 To 3
-            connect.BtnConnect.PerformClick()
-            If Pump(Function() ConnectBit, 3000) OrElse address <> "1" Then Exit For
-            Pump(Function() connect.BtnConnect.Enabled, 2000)
-        Next
+        connect.BtnConnect.PerformClick()
+        Pump(Function() ConnectBit, 3000)
         Pump(Function() connect.IsDisposed OrElse connect.BtnConnect.Enabled, 3000)
     End Sub
 End Module

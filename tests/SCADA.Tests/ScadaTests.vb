@@ -15,15 +15,6 @@ Public Class ScadaTests
         Return "messages: " & String.Join(" | ", Messages) & " drive: " & If(drive Is Nothing, "", String.Join(" | ", drive.Log))
     End Function
 
-    Private Shared Sub CloseAll()
-        Forms.Forms.Form1 = Nothing
-        Forms.Forms.RemoteControl = Nothing
-        Forms.Forms.FunCode = Nothing
-        Forms.Forms.Plot = Nothing
-        Forms.Forms.ConnectSet = Nothing
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub ConnectTurnsTheStatusGreenAndAnUnansweredAddressFails()
         OnUi(Sub()
@@ -45,7 +36,6 @@ Public Class ScadaTests
                      Assert.False(ConnectBit)
                      Assert.Empty(drive.Log)
                  End Using
-                 CloseAll()
              End Sub)
     End Sub
 
@@ -60,7 +50,6 @@ Public Class ScadaTests
                      Assert.NotEqual("Refresh", connect.cboCommPorts.Text)
                      Assert.StartsWith("/dev/tty", connect.cboCommPorts.Text)
                  End Using
-                 CloseAll()
              End Sub)
     End Sub
 
@@ -72,7 +61,7 @@ Public Class ScadaTests
                      Dim remote As RemoteControl = Forms.Forms.RemoteControl
                      remote.Show()
                      Assert.Equal(31, remote.GridView_U0.Rows.Count)
-                     Assert.True(Pump(Function() CStr(remote.GridView_U0.Rows(3).Cells("Column5").Value) = "50.00Hz"), Diagnose(drive))
+                     Assert.True(Pump(Function() Convert.ToString(remote.GridView_U0.Rows(3).Cells("Column5").Value) = "50.00Hz"), Diagnose(drive))
                      Assert.Equal("4," & FaultTable(4), remote.GridView_U0.Rows(0).Cells("Column5").Value)
                      Assert.True(Pump(Function() remote.Tbx_FaultContent.Text = "故障原因：" & FaultTable(13)), Diagnose(drive))
                  End Using
@@ -90,7 +79,6 @@ Public Class ScadaTests
                      Assert.True(Pump(Function() remote.Lbl_Runstate.Text = "FWD Running", 20000), Diagnose(drive))
                      Assert.Contains("write 2000 1", drive.Log)
                  End Using
-                 CloseAll()
              End Sub)
     End Sub
 
@@ -116,7 +104,6 @@ Public Class ScadaTests
                      Assert.Single(drive.Log.Where(Function(l) l.StartsWith("write 9000")))
                      Assert.True(Pump(Function() remote.AxiSeg_Display.Value = 30), Diagnose(drive))
                  End Using
-                 CloseAll()
              End Sub)
     End Sub
 
@@ -129,7 +116,7 @@ Public Class ScadaTests
                      funCode.Show()
                      Dim grid As DataGridView = funCode.DataGridView1
                      Assert.Equal(29, grid.Rows.Count)
-                     Assert.True(Pump(Function() CStr(grid.Rows(10).Cells("Column5").Value) = "-0.5"), Diagnose(drive))
+                     Assert.True(Pump(Function() Convert.ToString(grid.Rows(10).Cells("Column5").Value) = "-0.5"), Diagnose(drive))
                      Assert.Equal("7", grid.Rows(1).Cells("Column5").Value)
                      grid.Rows(0).Cells("Column7").Value = "5"
                      Click(grid, funCode.Column3.Index, 0)
@@ -138,9 +125,8 @@ Public Class ScadaTests
                      grid.Rows(0).Cells("Column7").Value = "5"
                      Click(grid, funCode.Column8.Index, 0)
                      Assert.True(Pump(Function() drive.Log.Contains("write F000 5")), Diagnose(drive))
-                     Assert.True(Pump(Function() CStr(grid.Rows(0).Cells("Column5").Value) = "5"), Diagnose(drive))
+                     Assert.True(Pump(Function() Convert.ToString(grid.Rows(0).Cells("Column5").Value) = "5"), Diagnose(drive))
                  End Using
-                 CloseAll()
              End Sub)
     End Sub
 
@@ -161,29 +147,27 @@ Public Class ScadaTests
                  Assert.IsType(Of DataGridViewComboBoxCell)(grid.Rows(4).Cells("Column7"))
                  Assert.Equal(6, CType(grid.Rows(4).Cells("Column7"), DataGridViewComboBoxCell).Items.Count)
                  Assert.True(grid.Rows(6).Cells("Column7").ReadOnly)
-                 CloseAll()
              End Sub)
     End Sub
 
     <Fact>
     Public Sub ResumeStartsThePlotWithTheDriveValues()
         OnUi(Sub()
-                 Using drive As New Drive("--set", "9000=3000")
+                 Using drive As New Drive("--set", "7102=1234")
                      StartAndConnect(drive)
                      Dim plot As Plot = Forms.Forms.Plot
                      plot.Show()
-                     plot.CmbPlot2.SelectedIndex = 2
+                     plot.CmbPlot2.SelectedIndex = 3
                      Pump(Function() False, 300)
                      Assert.Equal(0, plot.AxiPlotX1.Channel(1).Count)
                      GetType(AxiPlotLibrary.AxiPlotX).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(plot.AxiPlotX1, {New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
                      Assert.True(Pump(Function() plot.AxiPlotX1.Channel(1).Count > 2, 8000), Diagnose(drive))
-                     Assert.Equal(30.0, plot.AxiPlotX1.Channel(1).GetY(0), 3)
+                     Assert.Equal(123.4, plot.AxiPlotX1.Channel(1).GetY(0), 3)
                      plot.CmbCursor.SelectedIndex = 1
                      plot.AxiPlotX1.PlaceDataCursor(0)
                      plot.AxiPlotX1.PlaceDataCursor(plot.AxiPlotX1.Channel(1).GetX(1))
                      Assert.EndsWith("ms", plot.AxiPlotX1.DataCursorHint)
                  End Using
-                 CloseAll()
              End Sub)
     End Sub
 End Class
