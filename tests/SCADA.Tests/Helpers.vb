@@ -100,6 +100,7 @@ Public Module Helpers
         Public Sub New(ParamArray options() As String)
             number += 1
             Port = "/dev/ttyUSB" & number
+            File.Delete(Port)
             Dim info As New ProcessStartInfo(Path.Combine(Root, "stubs/CM530Drive/drive.sh"), Port & " --log " & LogFile & " " & String.Join(" ", options)) With {.UseShellExecute = False}
             process = Diagnostics.Process.Start(info)
             Dim clock As Stopwatch = Stopwatch.StartNew()
@@ -121,6 +122,8 @@ Public Module Helpers
             ConnectBit = False
             If Not process.HasExited Then process.Kill()
             process.WaitForExit()
+            ' socat, killed, leaves its link behind, and the port list would show it.
+            File.Delete(Port)
         End Sub
     End Class
 
