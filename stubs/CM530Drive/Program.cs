@@ -2,8 +2,8 @@
 // read-holding-registers (03) and write-single-register (06) frames addressed to it with a correct
 // CRC16, over standard input and output (drive.sh puts it behind a pty made by socat). Registers are
 // 16 bits, all 0 at start except F0.20 (frequency decimals) = 2. A write is stored and echoed; a
-// command to 0x2000 sets the state at 0x3000 (1 forward, 2 reverse, 6 stop, 7 fault reset, which
-// clears the fault code at 0x8000); U1-00 (0x7100) is the set frequency (0x9000) while running and 0
+// command to 0x2000 sets the state at 0x3000 (1 forward and 2 reverse give 1 and 2, 6 stop gives 3;
+// 7, fault reset, clears the fault code at 0x8000 instead); U1-00 (0x7100) is the set frequency (0x9000) while running and 0
 // when stopped, U1-01 (0x7101) the set frequency. Each answered frame is logged as a line.
 //   CM530Drive [--address N] [--set HEXREG=VALUE]... [--log FILE]
 namespace CM530Drive

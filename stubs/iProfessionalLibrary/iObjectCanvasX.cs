@@ -1,12 +1,11 @@
 // Stand-in for the object canvas ActiveX control behind AxiObjectCanvasX, off Windows. It is
 // registered for the wrapper's CLSID, so the ActiveX host stand-in creates it. It raises its click,
 // mouse and key events through the connected sinks, uses the key that comes back (it shows the last
-// key it got), and hands new OPC data through OnBeforeNewOPCData before keeping it. It holds no
-// drawing objects, so the Object events are not raised.
+// key it got), and hands new OPC data through OnBeforeNewOPCData, then raises OnNewOPCData. It holds
+// no drawing objects, so the Object events are not raised.
 namespace iProfessionalLibrary
 {
     using System;
-    using System.Collections.Generic;
     using System.Drawing;
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
@@ -17,7 +16,6 @@ namespace iProfessionalLibrary
     public class iObjectCanvasX : Control, IiObjectCanvasX, IConnectionPointContainer
     {
         private readonly ConnectionPoint<IiObjectCanvasXEvents> events = new ConnectionPoint<IiObjectCanvasXEvents>();
-        private readonly Dictionary<int, object> opcData = new Dictionary<int, object>();
 
         public iObjectCanvasX()
         {
@@ -32,12 +30,9 @@ namespace iProfessionalLibrary
         public object ReceiveOPCData(int index, object data)
         {
             events.Raise(s => s.OnBeforeNewOPCData(index, ref data));
-            opcData[index] = data;
             events.Raise(s => s.OnNewOPCData(index));
             return data;
         }
-
-        public object GetOPCItemData(int index) => opcData[index];
 
         void IConnectionPointContainer.EnumConnectionPoints(out IEnumConnectionPoints ppEnum) => events.EnumConnectionPoints(out ppEnum);
 
