@@ -493,7 +493,19 @@ Public Class RemoteControl
         Else
             SendCommandPack(SlaveID, 2, &HF0, 4, 0)
         End If
-        SerialPort1.Write(sendByte, 0, sendByte.Length)
+        If SerialPort1.IsOpen Then
+            SerialPort1.Write(sendByte, 0, sendByte.Length)
+        Else
+            Timer1.Enabled = False                 '关闭定时器
+            If SoftLanguage = "zh" Then
+                MsgBox("请确认连接是否断开")
+                Main.ToolLabel2.Text = "通讯已断开！"
+            Else
+                MsgBox("Please confirm whether the connection is disconnected.")
+                Main.ToolLabel2.Text = "Communications have been disconnected！"
+            End If
+            Main.ToolLabel2.BackColor = Color.Red
+        End If
     End Sub
 
     ''' <summary>
@@ -510,8 +522,8 @@ Public Class RemoteControl
     Private Sub AxiSeg_Display_OnValueChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxiSeg_Display.OnValueChange
         If SerialPort1.IsOpen And ModifyFre Then
 
-            ' Scaled by a fixed 100, so 50.00 is sent as 5000.
-            SendCommandPack(SlaveID, 2, &H90, 0, AxiSeg_Display.Value * 100)
+            ' Scaled by the drive's frequency decimal count, so 50.00 with 2 decimals is sent as 5000.
+            SendCommandPack(SlaveID, 2, &H90, 0, AxiSeg_Display.Value * 10 ^ FreDecimalNum)
             SerialPort1.Write(sendByte, 0, sendByte.Length)
             ModifyFre = False
 
@@ -529,7 +541,9 @@ Public Class RemoteControl
     End Sub
 
     Private Sub RemoteControl_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseClick
-        Form1.Close()
-        Timer1.Enabled = True
+        If Form1.Visible Then
+            Form1.Close()
+            Timer1.Enabled = True
+        End If
     End Sub
 End Class

@@ -79,6 +79,11 @@ Public Class ScadaTests
                      Assert.True(Pump(Function() remote.Lbl_Runstate.Text = "FWD Running", 20000), Diagnose(drive))
                      Assert.Contains("write 2000 1", drive.Log)
                  End Using
+                 Messages.Clear()
+                 Dim closed As RemoteControl = Forms.Forms.RemoteControl
+                 closed.RemoteControlBit.IsOn = False
+                 Assert.True(Pump(Function() Messages.Any(Function(m) m.Contains("disconnected"))))
+                 Assert.Equal(Color.Red, Forms.Forms.Main.ToolLabel2.BackColor)
              End Sub)
     End Sub
 
@@ -103,6 +108,19 @@ Public Class ScadaTests
                      Assert.True(Pump(Function() drive.Log.Contains("write 9000 3000")), Diagnose(drive))
                      Assert.Single(drive.Log.Where(Function(l) l.StartsWith("write 9000")))
                      Assert.True(Pump(Function() remote.AxiSeg_Display.Value = 30), Diagnose(drive))
+                 End Using
+                 CloseAll()
+                 Using drive As New Drive("--set", "F014=1", "--set", "9000=250")
+                     StartAndConnect(drive)
+                     Dim remote As RemoteControl = Forms.Forms.RemoteControl
+                     remote.Show()
+                     Assert.True(Pump(Function() remote.AxiSeg_Display.Value = 25), Diagnose(drive))
+                     GetType(AxisAnalogLibrary.AxiSevenSegmentAnalogX).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(remote.AxiSeg_Display, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                     Dim pad As Form1 = Forms.Forms.Form1
+                     CType(pad.Controls("btn_3"), Button).PerformClick()
+                     CType(pad.Controls("btn_0"), Button).PerformClick()
+                     CType(pad.Controls("btn_12"), Button).PerformClick()
+                     Assert.True(Pump(Function() drive.Log.Contains("write 9000 300")), Diagnose(drive))
                  End Using
              End Sub)
     End Sub
