@@ -39,6 +39,7 @@ Public Class FunCode
         ' Data_Handle suspends this binding while reply chunks arrive.
         myCurrencyManager = Me.BindingContext(DataGridView1.DataSource)
         If SerialPort1.IsOpen = True Then
+            groupIndex = 0
             ReadNum = 12
             SendCommandPack(SlaveID, 1, &HF0, 0, ReadNum)
             SerialPort1.Write(sendByte, 0, sendByte.Length)        '发送数据
@@ -107,8 +108,8 @@ Public Class FunCode
         ' Sizes the value array to the group's parameter count while keeping chunks already
         ' stored.
         ReDim Preserve GroupContent(cmbfuncode1.SelectedIndex, groupIndex).Funcode_Value(GroupContent(cmbfuncode1.SelectedIndex, groupIndex).FunCode_Num - 1)
-        myCurrencyManager.SuspendBinding()
         If ReceData(1) = 3 Then
+            myCurrencyManager.SuspendBinding()
             ' Byte 2 holds the number of data bytes, and each value is two bytes, high first. For
             ' example, bytes 0x01 0x2C give 300.
             For index = 0 To ReceData(2) - 1 Step 2
@@ -122,7 +123,7 @@ Public Class FunCode
                     If DataGridView1.Rows(index).Cells("Column12").Value > 8 Then
                         ' Rows with Column12 above 8 hold signed values. For example, a reading of
                         ' 65531 becomes -5.
-                        If GroupContent(cmbfuncode1.SelectedIndex, groupIndex).Funcode_Value(index) > 32768 Then
+                        If GroupContent(cmbfuncode1.SelectedIndex, groupIndex).Funcode_Value(index) > 32767 Then
                             GroupContent(cmbfuncode1.SelectedIndex, groupIndex).Funcode_Value(index) = GroupContent(cmbfuncode1.SelectedIndex, groupIndex).Funcode_Value(index) - &H10000
                         End If
                     End If
@@ -181,11 +182,11 @@ Public Class FunCode
                 If DataGridView1.Rows(EditRowIndex).Cells("Column12").Value > 8 Then
                     ' Undoes the 0x10000 offset added before the write, so the grid shows the
                     ' signed value again.
-                    If EditOkValue > 32768 Then
+                    If EditOkValue > 32767 Then
                         EditOkValue = EditOkValue - &H10000
                     End If
                 End If
-                DataGridView1.Rows(EditRowIndex).Cells("Column5").Value = EditOkValue * 0.1 ^ DataGridView1.Rows(EditRowIndex).Cells("Column11").Value
+                DataGridView1.Rows(EditRowIndex).Cells("Column5").Value = Format(EditOkValue * 0.1 ^ DataGridView1.Rows(EditRowIndex).Cells("Column11").Value, "#0." & StrDup(DataGridView1.Rows(EditRowIndex).Cells("Column11").Value, "0"))
                 If DataGridView1.Rows(EditRowIndex).Cells("Column3").EditedFormattedValue <> Nothing Then
                     If DataGridView1.Rows(EditRowIndex).Cells("Column3").Value <> Convert.ToSingle(DataGridView1.Rows(EditRowIndex).Cells("Column5").Value) Then
                         DataGridView1.Rows(EditRowIndex).Cells("Column5").Style.BackColor = Color.CadetBlue
@@ -221,7 +222,7 @@ Public Class FunCode
             Thread.Sleep(200)
             If SerialPort1.BytesToRead >= 7 Then
                 Dim ReadLen As Byte = SerialPort1.BytesToRead
-                Dim ReceData(SerialPort1.BytesToRead - 1) As Byte   '定义缓冲区数组
+                Dim ReceData(ReadLen - 1) As Byte   '定义缓冲区数组
                 For i = 0 To ReadLen - 1
                     ReceData(i) = SerialPort1.ReadByte
                 Next

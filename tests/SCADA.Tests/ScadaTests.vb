@@ -144,6 +144,13 @@ Public Class ScadaTests
                      Click(grid, funCode.Column8.Index, 0)
                      Assert.True(Pump(Function() drive.Log.Contains("write F000 5")), Diagnose(drive))
                      Assert.True(Pump(Function() Convert.ToString(grid.Rows(0).Cells("Column5").Value) = "5"), Diagnose(drive))
+                     Assert.False(funCode.BindingContext(grid.DataSource).IsBindingSuspended)
+                     funCode.cmbfuncode2.Text = "F1"
+                     funCode.Button2.PerformClick()
+                     Assert.True(Pump(Function() drive.Log.Contains("read F118 6")), Diagnose(drive))
+                     funCode.Close()
+                     Forms.Forms.FunCode.Show()
+                     Assert.True(Pump(Function() drive.Log.Count(Function(l) l = "read F018 5") = 2), Diagnose(drive))
                  End Using
              End Sub)
     End Sub
