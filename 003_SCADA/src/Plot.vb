@@ -105,7 +105,7 @@ Public Class Plot
             PlotArray(PlotValueIndex - 1) = ReceData(3) * 256 + ReceData(4)
 
             ' Converts the unsigned 16-bit reading to signed, e.g. 65535 becomes -1.
-            If PlotArray(PlotValueIndex - 1) > 32768 Then
+            If PlotArray(PlotValueIndex - 1) > 32767 Then
                 PlotArray(PlotValueIndex - 1) -= 65536
             End If
 
@@ -319,8 +319,8 @@ Public Class Plot
 
     Private Sub AxiPlotX1_OnDataCursorCustomizeHint(ByVal sender As System.Object, ByVal e As AxiPlotLibrary.IiPlotXEvents_OnDataCursorCustomizeHintEvent) Handles AxiPlotX1.OnDataCursorCustomizeHint
         If AxiPlotX1.DataCursor(0).Style = iPlotLibrary.TxiPlotDataCursorStyle.ipcsDeltaX Then
-            ' A tick difference is shown times 25 with "ms", e.g. 4 ticks show as 100ms.
-            e.aText = (e.aText * 25) & "ms"
+            ' A tick difference is shown times the sample time with "ms", e.g. 4 ticks of 50ms show as 200ms.
+            e.aText = (e.aText * Timer1.Interval) & "ms"
         End If
     End Sub
 

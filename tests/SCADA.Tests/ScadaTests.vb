@@ -189,9 +189,9 @@ Public Class ScadaTests
                      Assert.True(Pump(Function() plot.AxiPlotX1.Channel(1).Count > 2, 8000), Diagnose(drive))
                      Assert.Equal(123.4, plot.AxiPlotX1.Channel(1).GetY(0), 3)
                      plot.CmbCursor.SelectedIndex = 1
-                     plot.AxiPlotX1.PlaceDataCursor(0)
-                     plot.AxiPlotX1.PlaceDataCursor(plot.AxiPlotX1.Channel(1).GetX(1))
-                     Assert.EndsWith("ms", plot.AxiPlotX1.DataCursorHint)
+                     plot.AxiPlotX1.PlaceDataCursor(plot.AxiPlotX1.Channel(0).GetX(0))
+                     plot.AxiPlotX1.PlaceDataCursor(plot.AxiPlotX1.Channel(0).GetX(1))
+                     Assert.Equal((plot.AxiPlotX1.Channel(0).GetX(1) - plot.AxiPlotX1.Channel(0).GetX(0)) * 50 & "ms", plot.AxiPlotX1.DataCursorHint)
                  End Using
              End Sub)
     End Sub
