@@ -4,13 +4,13 @@
 # The drive stand-in stops when SCADA ends. Options are handed to the drive, e.g. --set 8000=4.
 set -eu
 cd "$(dirname "$0")"
-[ -f 003_SCADA/src/bin/Debug/net48/SCADA.exe ] || dotnet build SCADA.slnx --nologo -v q
+[ -f SCADA/bin/Debug/net48/SCADA.exe ] || dotnet build SCADA.slnx --nologo -v q
 port=${SCADA_PORT:-/dev/ttyUSB0}
 stubs/CM530Drive/drive.sh "$port" --log "${SCADA_DRIVE_LOG:-/tmp/cm530-drive.log}" "$@" &
 drive=$!
 trap 'kill $drive 2>/dev/null' EXIT
 for _ in $(seq 50); do [ -e "$port" ] && break; sleep 0.1; done
-cd 003_SCADA/src/bin/Debug/net48
+cd SCADA/bin/Debug/net48
 if [ -n "${DISPLAY:-}" ]; then
     mono SCADA.exe
 else
