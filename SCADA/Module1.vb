@@ -103,10 +103,10 @@ Module Module1
         Public FunCode_Num As Byte '功能码编号
         Public Funcode_Not() As Byte '功能码所属组编号
         Public Funcode_Value() As Integer '功能码当前值
-        Sub New(ByVal aa As Byte, ByVal bb() As Byte, ByRef cc() As Integer)
-            FunCode_Num = aa
-            Funcode_Not = bb
-            Funcode_Value = cc
+        Sub New(ByVal funCodeNum As Byte, ByVal funcodeNot() As Byte, ByRef funcodeValue() As Integer)
+            FunCode_Num = funCodeNum
+            Funcode_Not = funcodeNot
+            Funcode_Value = funcodeValue
         End Sub
     End Structure
     ''' <summary>
@@ -125,33 +125,33 @@ Module Module1
     ''' high-order byte. The result is read from these two globals. For 01 03 00 00 00 01 it leaves
     ''' crc16hi = &amp;H84 and crc16lo = &amp;H0A.
     ''' </summary>
-    Public Function CRC16(ByVal VerifyData() As Byte, ByVal VerigyDataLength As Integer)
+    Public Function CRC16(ByVal VerifyData() As Byte, ByVal VerifyDataLength As Integer)
         Dim i As Integer
         Dim di As Integer
-        Dim gb_2f, gb_8f As Byte
+        Dim loBefore, hiBefore As Byte
         crc16lo = &HFF
         crc16hi = &HFF
-        Const GB_F5 = &HA0
-        Const GB_8C = &H1
-        For i = 0 To VerigyDataLength - 1
+        Const POLY_LO = &HA0
+        Const POLY_HI = &H1
+        For i = 0 To VerifyDataLength - 1
             crc16hi = crc16hi Xor VerifyData(i)
 
             For di = 0 To 7
-                gb_2f = CByte(crc16lo)
-                gb_8f = CByte(crc16hi)
+                loBefore = CByte(crc16lo)
+                hiBefore = CByte(crc16hi)
                 crc16lo = crc16lo \ 2
                 crc16hi = crc16hi \ 2
 
                 ' The bit shifted out of the high-order byte carries into bit 7 of the low-order
                 ' byte, so the two Integers act as one 16-bit register.
-                If gb_2f And &H1 Then
+                If loBefore And &H1 Then
                     crc16hi = crc16hi Or &H80
                 End If
                 ' The low-order bit that was shifted out decides the XOR: &HA0 into the high-order
                 ' byte and &H01 into the low-order byte together give &HA001.
-                If gb_8f And &H1 Then
-                    crc16lo = crc16lo Xor GB_F5
-                    crc16hi = crc16hi Xor GB_8C
+                If hiBefore And &H1 Then
+                    crc16lo = crc16lo Xor POLY_LO
+                    crc16hi = crc16hi Xor POLY_HI
                 End If
             Next
         Next
@@ -207,10 +207,10 @@ Module Module1
         Public Plot_BitValue As Byte
         Public Plot_Num As Byte
         Public Plot_Group() As Byte
-        Sub New(ByVal aa As Byte, ByVal bb As Byte, ByRef cc() As Byte)
-            Plot_BitValue = aa
-            Plot_Num = bb
-            Plot_Group = cc
+        Sub New(ByVal plotBitValue As Byte, ByVal plotNum As Byte, ByRef plotGroup() As Byte)
+            Plot_BitValue = plotBitValue
+            Plot_Num = plotNum
+            Plot_Group = plotGroup
         End Sub
     End Structure
     '定义所有功能码组
