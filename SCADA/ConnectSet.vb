@@ -178,10 +178,10 @@ Public Class ConnectSet
         ' DataReceived fires on a worker thread, and Invoke would throw once the form is disposed
         ' or before its handle exists.
         If Me.IsDisposed = True Or Me.IsHandleCreated = False Then Exit Sub
-        Me.Invoke(New EventHandler(AddressOf Data_Receiveing))
+        Me.Invoke(New EventHandler(AddressOf Data_Receiving))
     End Sub
 
-    Private Sub Data_Receiveing(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Data_Receiving(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim byteNum As Byte
         Dim receiveByte() As Byte
 

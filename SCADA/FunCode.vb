@@ -100,7 +100,7 @@ Public Class FunCode
             DataGridView1.Rows(EditRowIndex).Cells("Column7").Value = ""
         End If
     End Sub
-    Private Sub DataGridView1_DataError1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
+    Private Sub DataGridView1_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
 
     End Sub
     Private Sub Data_Handle(ByVal ReceData As Byte())
@@ -210,11 +210,11 @@ Public Class FunCode
         If Me.IsDisposed = True Or Me.IsHandleCreated = False Then
             Exit Sub
         Else
-            Me.Invoke(New System.EventHandler(AddressOf Data_Receiveing))
+            Me.Invoke(New System.EventHandler(AddressOf Data_Receiving))
         End If
     End Sub
    
-    Private Sub Data_Receiveing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Data_Receiving(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             ' Runs on the UI thread through Invoke, so the form is blocked for this pause. The
             ' pause gives the rest of the reply frame time to arrive before the byte count is

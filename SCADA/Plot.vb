@@ -63,9 +63,9 @@ Public Class Plot
         If IsDisposed Or Not (IsHandleCreated) Then Return
         ' SerialPort raises DataReceived off the UI thread, so the reply is handled on the form's
         ' thread.
-        Me.Invoke(New System.EventHandler(AddressOf Data_Receiveing))
+        Me.Invoke(New System.EventHandler(AddressOf Data_Receiving))
     End Sub
-    Private Sub Data_Receiveing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Data_Receiving(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             ' Gives the rest of the reply time to arrive before the byte count is checked.
             Thread.Sleep(5)
@@ -312,7 +312,7 @@ Public Class Plot
         End If
     End Sub
 
-    Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles ClearData.Click
+    Private Sub ClearData_Click(sender As Object, e As EventArgs) Handles ClearData.Click
         AxiPlotX1.ClearAllData()
         AxiPlotX1.YAxis(0).Span = 100
     End Sub

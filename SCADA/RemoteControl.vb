@@ -15,7 +15,7 @@ Public Class RemoteControl
     Dim DataReceived As Boolean = True
     Dim FreDecimalNum As Byte = 2                        '最小数值：2，因为缓存的小数点需要同步面板
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub RemoteControl_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Setting SelectedIndex raises SelectedIndexChanged, which fills the unit labels.
         Cmb_Monitor1.SelectedIndex = 1                    '设置bit02
         Cmb_Monitor2.SelectedIndex = 0                    '设置bit00
@@ -187,11 +187,11 @@ Public Class RemoteControl
 
 
         '通过invoke方法使控件访问线程一致
-        Me.Invoke(New EventHandler(AddressOf Data_Receiveing))
+        Me.Invoke(New EventHandler(AddressOf Data_Receiving))
 
     End Sub
 
-    Private Sub Data_Receiveing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Data_Receiving(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             ' This runs on the UI thread through Invoke, so the 100 ms wait blocks the form while
             ' the rest of the frame arrives.
