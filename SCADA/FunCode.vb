@@ -75,9 +75,9 @@ Public Class FunCode
                     FunCodeType = CInt("&HB" & Hex(groupIndex))
                 Case "U"
                     If groupIndex = 0 Then
-                        FunCodeType = CInt("&H70")
+                        FunCodeType = &H70
                     ElseIf groupIndex = 1 Then
-                        FunCodeType = CInt("&H71")
+                        FunCodeType = &H71
                     End If
             End Select
             EditRowIndex = e.RowIndex
@@ -149,9 +149,9 @@ Public Class FunCode
                         SendCommandPack(SlaveID, 1, Val("&HB" & Hex(groupIndex)), AlreadyReadNum, ReadNum)
                     Case "U"
                         If groupIndex = 0 Then
-                            SendCommandPack(SlaveID, 1, Val("&H70"), AlreadyReadNum, ReadNum)
+                            SendCommandPack(SlaveID, 1, &H70, AlreadyReadNum, ReadNum)
                         ElseIf groupIndex = 1 Then
-                            SendCommandPack(SlaveID, 1, Val("&H71"), AlreadyReadNum, ReadNum)
+                            SendCommandPack(SlaveID, 1, &H71, AlreadyReadNum, ReadNum)
                         End If
                 End Select
                 SerialPort1.Write(sendByte, 0, sendByte.Length)        '发送数据
@@ -297,9 +297,9 @@ Public Class FunCode
                 SendCommandPack(SlaveID, 1, Val("&HB" & Hex(groupIndex)), AlreadyReadNum, ReadNum)
             Case "U"
                 If groupIndex = 0 Then
-                    SendCommandPack(SlaveID, 1, Val("&H70"), AlreadyReadNum, ReadNum)
+                    SendCommandPack(SlaveID, 1, &H70, AlreadyReadNum, ReadNum)
                 ElseIf groupIndex = 1 Then
-                    SendCommandPack(SlaveID, 1, Val("&H71"), AlreadyReadNum, ReadNum)
+                    SendCommandPack(SlaveID, 1, &H71, AlreadyReadNum, ReadNum)
                 End If
         End Select
         If SerialPort1.IsOpen = True Then
