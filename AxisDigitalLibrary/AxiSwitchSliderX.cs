@@ -1527,8 +1527,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemComputerName", ActiveXInvokeKind.MethodInvoke);
             }
-            string oPCItemComputerName = ocx.GetOPCItemComputerName(index);
-            return oPCItemComputerName;
+            return ocx.GetOPCItemComputerName(index);
         }
 
         public virtual string GetOPCItemServerName(int index)
@@ -1537,8 +1536,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemServerName", ActiveXInvokeKind.MethodInvoke);
             }
-            string oPCItemServerName = ocx.GetOPCItemServerName(index);
-            return oPCItemServerName;
+            return ocx.GetOPCItemServerName(index);
         }
 
         public virtual string GetOPCItemItemName(int index)
@@ -1547,8 +1545,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemItemName", ActiveXInvokeKind.MethodInvoke);
             }
-            string oPCItemItemName = ocx.GetOPCItemItemName(index);
-            return oPCItemItemName;
+            return ocx.GetOPCItemItemName(index);
         }
 
         public virtual string GetOPCItemPropertyName(int index)
@@ -1557,8 +1554,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemPropertyName", ActiveXInvokeKind.MethodInvoke);
             }
-            string oPCItemPropertyName = ocx.GetOPCItemPropertyName(index);
-            return oPCItemPropertyName;
+            return ocx.GetOPCItemPropertyName(index);
         }
 
         public virtual bool GetOPCItemAutoConnect(int index)
@@ -1567,8 +1563,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemAutoConnect", ActiveXInvokeKind.MethodInvoke);
             }
-            bool oPCItemAutoConnect = ocx.GetOPCItemAutoConnect(index);
-            return oPCItemAutoConnect;
+            return ocx.GetOPCItemAutoConnect(index);
         }
 
         public virtual int GetOPCItemUpdateRate(int index)
@@ -1577,8 +1572,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemUpdateRate", ActiveXInvokeKind.MethodInvoke);
             }
-            int oPCItemUpdateRate = ocx.GetOPCItemUpdateRate(index);
-            return oPCItemUpdateRate;
+            return ocx.GetOPCItemUpdateRate(index);
         }
 
         public virtual void SetOPCItemComputerName(int index, string value)
@@ -1654,8 +1648,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetObjectPointer", ActiveXInvokeKind.MethodInvoke);
             }
-            int objectPointer = ocx.GetObjectPointer();
-            return objectPointer;
+            return ocx.GetObjectPointer();
         }
 
         /// <summary>
@@ -1668,8 +1661,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetBytesJPEG", ActiveXInvokeKind.MethodInvoke);
             }
-            object bytesJPEG = ocx.GetBytesJPEG(compression, progressive);
-            return bytesJPEG;
+            return ocx.GetBytesJPEG(compression, progressive);
         }
 
         public virtual void SavePropertiesToFile(string fileName)
@@ -1727,8 +1719,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemData", ActiveXInvokeKind.MethodInvoke);
             }
-            object oPCItemData = ocx.GetOPCItemData(index);
-            return oPCItemData;
+            return ocx.GetOPCItemData(index);
         }
 
         public virtual short GetOPCItemQuality(int index)
@@ -1737,8 +1728,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemQuality", ActiveXInvokeKind.MethodInvoke);
             }
-            short oPCItemQuality = ocx.GetOPCItemQuality(index);
-            return oPCItemQuality;
+            return ocx.GetOPCItemQuality(index);
         }
 
         public virtual double GetOPCItemTimeStamp(int index)
@@ -1747,8 +1737,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemTimeStamp", ActiveXInvokeKind.MethodInvoke);
             }
-            double oPCItemTimeStamp = ocx.GetOPCItemTimeStamp(index);
-            return oPCItemTimeStamp;
+            return ocx.GetOPCItemTimeStamp(index);
         }
 
         public virtual void SetOPCItemData(int index, object value)
@@ -1766,8 +1755,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemActive", ActiveXInvokeKind.MethodInvoke);
             }
-            bool oPCItemActive = ocx.GetOPCItemActive(index);
-            return oPCItemActive;
+            return ocx.GetOPCItemActive(index);
         }
 
         public virtual string GetOPCItemGroupName(int index)
@@ -1776,8 +1764,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemGroupName", ActiveXInvokeKind.MethodInvoke);
             }
-            string oPCItemGroupName = ocx.GetOPCItemGroupName(index);
-            return oPCItemGroupName;
+            return ocx.GetOPCItemGroupName(index);
         }
 
         public virtual void SetOPCItemGroupName(int index, string value)
@@ -1813,8 +1800,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetBytesPNG", ActiveXInvokeKind.MethodInvoke);
             }
-            object bytesPNG = ocx.GetBytesPNG(compression);
-            return bytesPNG;
+            return ocx.GetBytesPNG(compression);
         }
 
         public virtual void SaveImageToPNG(string fileName, int compression)
@@ -1835,8 +1821,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemDataNow", ActiveXInvokeKind.MethodInvoke);
             }
-            object oPCItemDataNow = ocx.GetOPCItemDataNow(index, ref quality);
-            return oPCItemDataNow;
+            return ocx.GetOPCItemDataNow(index, ref quality);
         }
 
         public virtual bool GetOPCItemUpdateSuspended(int index)
@@ -1845,8 +1830,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemUpdateSuspended", ActiveXInvokeKind.MethodInvoke);
             }
-            bool oPCItemUpdateSuspended = ocx.GetOPCItemUpdateSuspended(index);
-            return oPCItemUpdateSuspended;
+            return ocx.GetOPCItemUpdateSuspended(index);
         }
 
         public virtual double GetOPCItemScalar(int index)
@@ -1855,8 +1839,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemScalar", ActiveXInvokeKind.MethodInvoke);
             }
-            double oPCItemScalar = ocx.GetOPCItemScalar(index);
-            return oPCItemScalar;
+            return ocx.GetOPCItemScalar(index);
         }
 
         public virtual double GetOPCItemOffset(int index)
@@ -1865,8 +1848,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetOPCItemOffset", ActiveXInvokeKind.MethodInvoke);
             }
-            double oPCItemOffset = ocx.GetOPCItemOffset(index);
-            return oPCItemOffset;
+            return ocx.GetOPCItemOffset(index);
         }
 
         public virtual void SetOPCItemScalar(int index, double value)
@@ -1906,8 +1888,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("GetPositionLabel", ActiveXInvokeKind.MethodInvoke);
             }
-            string positionLabel = ocx.GetPositionLabel(index);
-            return positionLabel;
+            return ocx.GetPositionLabel(index);
         }
 
         public virtual void ShowPropertyEditor()
@@ -2019,8 +2000,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("OPCAddItem", ActiveXInvokeKind.MethodInvoke);
             }
-            int num = ocx.OPCAddItem();
-            return num;
+            return ocx.OPCAddItem();
         }
 
         public virtual int OPCItemCount()
@@ -2029,8 +2009,7 @@ namespace AxisDigitalLibrary
             {
                 throw new AxHost.InvalidActiveXStateException("OPCItemCount", ActiveXInvokeKind.MethodInvoke);
             }
-            int num = ocx.OPCItemCount();
-            return num;
+            return ocx.OPCItemCount();
         }
 
         public virtual void OPCRemoveAllItems()
