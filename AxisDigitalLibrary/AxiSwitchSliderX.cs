@@ -1131,31 +1131,31 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnKeyPressEventHandler handler;
-                IiSwitchSliderXEvents_OnKeyPressEventHandler handler2 = this.keyPressHandler;
+                IiSwitchSliderXEvents_OnKeyPressEventHandler snapshot;
+                IiSwitchSliderXEvents_OnKeyPressEventHandler current = this.keyPressHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnKeyPressEventHandler handler3 = (IiSwitchSliderXEvents_OnKeyPressEventHandler) Delegate.Combine(handler, value);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnKeyPressEventHandler updated = (IiSwitchSliderXEvents_OnKeyPressEventHandler) Delegate.Combine(snapshot, value);
                     // CompareExchange returns the value it found; if that is not the snapshot we
                     // combined from, another thread won the race and the loop retries.
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyPressEventHandler>(ref this.keyPressHandler, handler3, handler);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyPressEventHandler>(ref this.keyPressHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnKeyPressEventHandler handler;
-                IiSwitchSliderXEvents_OnKeyPressEventHandler handler2 = this.keyPressHandler;
+                IiSwitchSliderXEvents_OnKeyPressEventHandler snapshot;
+                IiSwitchSliderXEvents_OnKeyPressEventHandler current = this.keyPressHandler;
                 do
                 {
-                    handler = handler2;
+                    snapshot = current;
                     // Removing a handler that was never added leaves the list as it was; removing
                     // the last one sets the field to null, which the Raise methods check for.
-                    IiSwitchSliderXEvents_OnKeyPressEventHandler handler3 = (IiSwitchSliderXEvents_OnKeyPressEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyPressEventHandler>(ref this.keyPressHandler, handler3, handler);
+                    IiSwitchSliderXEvents_OnKeyPressEventHandler updated = (IiSwitchSliderXEvents_OnKeyPressEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyPressEventHandler>(ref this.keyPressHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1163,27 +1163,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                EventHandler handler;
-                EventHandler handler2 = this.positionChangeHandler;
+                EventHandler snapshot;
+                EventHandler current = this.positionChangeHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                EventHandler handler;
-                EventHandler handler2 = this.positionChangeHandler;
+                EventHandler snapshot;
+                EventHandler current = this.positionChangeHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1191,27 +1191,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                EventHandler handler;
-                EventHandler handler2 = this.clickHandler;
+                EventHandler snapshot;
+                EventHandler current = this.clickHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.clickHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.clickHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                EventHandler handler;
-                EventHandler handler2 = this.clickHandler;
+                EventHandler snapshot;
+                EventHandler current = this.clickHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.clickHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.clickHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1219,27 +1219,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                EventHandler handler;
-                EventHandler handler2 = this.dblClickHandler;
+                EventHandler snapshot;
+                EventHandler current = this.dblClickHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.dblClickHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.dblClickHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                EventHandler handler;
-                EventHandler handler2 = this.dblClickHandler;
+                EventHandler snapshot;
+                EventHandler current = this.dblClickHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.dblClickHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.dblClickHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1247,27 +1247,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnMouseDownEventHandler handler;
-                IiSwitchSliderXEvents_OnMouseDownEventHandler handler2 = this.mouseDownHandler;
+                IiSwitchSliderXEvents_OnMouseDownEventHandler snapshot;
+                IiSwitchSliderXEvents_OnMouseDownEventHandler current = this.mouseDownHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnMouseDownEventHandler handler3 = (IiSwitchSliderXEvents_OnMouseDownEventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseDownEventHandler>(ref this.mouseDownHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnMouseDownEventHandler updated = (IiSwitchSliderXEvents_OnMouseDownEventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseDownEventHandler>(ref this.mouseDownHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnMouseDownEventHandler handler;
-                IiSwitchSliderXEvents_OnMouseDownEventHandler handler2 = this.mouseDownHandler;
+                IiSwitchSliderXEvents_OnMouseDownEventHandler snapshot;
+                IiSwitchSliderXEvents_OnMouseDownEventHandler current = this.mouseDownHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnMouseDownEventHandler handler3 = (IiSwitchSliderXEvents_OnMouseDownEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseDownEventHandler>(ref this.mouseDownHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnMouseDownEventHandler updated = (IiSwitchSliderXEvents_OnMouseDownEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseDownEventHandler>(ref this.mouseDownHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1275,27 +1275,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnMouseMoveEventHandler handler;
-                IiSwitchSliderXEvents_OnMouseMoveEventHandler handler2 = this.mouseMoveHandler;
+                IiSwitchSliderXEvents_OnMouseMoveEventHandler snapshot;
+                IiSwitchSliderXEvents_OnMouseMoveEventHandler current = this.mouseMoveHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnMouseMoveEventHandler handler3 = (IiSwitchSliderXEvents_OnMouseMoveEventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseMoveEventHandler>(ref this.mouseMoveHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnMouseMoveEventHandler updated = (IiSwitchSliderXEvents_OnMouseMoveEventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseMoveEventHandler>(ref this.mouseMoveHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnMouseMoveEventHandler handler;
-                IiSwitchSliderXEvents_OnMouseMoveEventHandler handler2 = this.mouseMoveHandler;
+                IiSwitchSliderXEvents_OnMouseMoveEventHandler snapshot;
+                IiSwitchSliderXEvents_OnMouseMoveEventHandler current = this.mouseMoveHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnMouseMoveEventHandler handler3 = (IiSwitchSliderXEvents_OnMouseMoveEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseMoveEventHandler>(ref this.mouseMoveHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnMouseMoveEventHandler updated = (IiSwitchSliderXEvents_OnMouseMoveEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseMoveEventHandler>(ref this.mouseMoveHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1303,27 +1303,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnMouseUpEventHandler handler;
-                IiSwitchSliderXEvents_OnMouseUpEventHandler handler2 = this.mouseUpHandler;
+                IiSwitchSliderXEvents_OnMouseUpEventHandler snapshot;
+                IiSwitchSliderXEvents_OnMouseUpEventHandler current = this.mouseUpHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnMouseUpEventHandler handler3 = (IiSwitchSliderXEvents_OnMouseUpEventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseUpEventHandler>(ref this.mouseUpHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnMouseUpEventHandler updated = (IiSwitchSliderXEvents_OnMouseUpEventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseUpEventHandler>(ref this.mouseUpHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnMouseUpEventHandler handler;
-                IiSwitchSliderXEvents_OnMouseUpEventHandler handler2 = this.mouseUpHandler;
+                IiSwitchSliderXEvents_OnMouseUpEventHandler snapshot;
+                IiSwitchSliderXEvents_OnMouseUpEventHandler current = this.mouseUpHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnMouseUpEventHandler handler3 = (IiSwitchSliderXEvents_OnMouseUpEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseUpEventHandler>(ref this.mouseUpHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnMouseUpEventHandler updated = (IiSwitchSliderXEvents_OnMouseUpEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnMouseUpEventHandler>(ref this.mouseUpHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1331,27 +1331,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnKeyDownEventHandler handler;
-                IiSwitchSliderXEvents_OnKeyDownEventHandler handler2 = this.keyDownHandler;
+                IiSwitchSliderXEvents_OnKeyDownEventHandler snapshot;
+                IiSwitchSliderXEvents_OnKeyDownEventHandler current = this.keyDownHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnKeyDownEventHandler handler3 = (IiSwitchSliderXEvents_OnKeyDownEventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyDownEventHandler>(ref this.keyDownHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnKeyDownEventHandler updated = (IiSwitchSliderXEvents_OnKeyDownEventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyDownEventHandler>(ref this.keyDownHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnKeyDownEventHandler handler;
-                IiSwitchSliderXEvents_OnKeyDownEventHandler handler2 = this.keyDownHandler;
+                IiSwitchSliderXEvents_OnKeyDownEventHandler snapshot;
+                IiSwitchSliderXEvents_OnKeyDownEventHandler current = this.keyDownHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnKeyDownEventHandler handler3 = (IiSwitchSliderXEvents_OnKeyDownEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyDownEventHandler>(ref this.keyDownHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnKeyDownEventHandler updated = (IiSwitchSliderXEvents_OnKeyDownEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyDownEventHandler>(ref this.keyDownHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1359,27 +1359,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnKeyUpEventHandler handler;
-                IiSwitchSliderXEvents_OnKeyUpEventHandler handler2 = this.keyUpHandler;
+                IiSwitchSliderXEvents_OnKeyUpEventHandler snapshot;
+                IiSwitchSliderXEvents_OnKeyUpEventHandler current = this.keyUpHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnKeyUpEventHandler handler3 = (IiSwitchSliderXEvents_OnKeyUpEventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyUpEventHandler>(ref this.keyUpHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnKeyUpEventHandler updated = (IiSwitchSliderXEvents_OnKeyUpEventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyUpEventHandler>(ref this.keyUpHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnKeyUpEventHandler handler;
-                IiSwitchSliderXEvents_OnKeyUpEventHandler handler2 = this.keyUpHandler;
+                IiSwitchSliderXEvents_OnKeyUpEventHandler snapshot;
+                IiSwitchSliderXEvents_OnKeyUpEventHandler current = this.keyUpHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnKeyUpEventHandler handler3 = (IiSwitchSliderXEvents_OnKeyUpEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyUpEventHandler>(ref this.keyUpHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnKeyUpEventHandler updated = (IiSwitchSliderXEvents_OnKeyUpEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnKeyUpEventHandler>(ref this.keyUpHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1391,27 +1391,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                EventHandler handler;
-                EventHandler handler2 = this.positionChangeUserHandler;
+                EventHandler snapshot;
+                EventHandler current = this.positionChangeUserHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeUserHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeUserHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                EventHandler handler;
-                EventHandler handler2 = this.positionChangeUserHandler;
+                EventHandler snapshot;
+                EventHandler current = this.positionChangeUserHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeUserHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeUserHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1419,27 +1419,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnNewOPCDataEventHandler handler;
-                IiSwitchSliderXEvents_OnNewOPCDataEventHandler handler2 = this.newOPCDataHandler;
+                IiSwitchSliderXEvents_OnNewOPCDataEventHandler snapshot;
+                IiSwitchSliderXEvents_OnNewOPCDataEventHandler current = this.newOPCDataHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnNewOPCDataEventHandler handler3 = (IiSwitchSliderXEvents_OnNewOPCDataEventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnNewOPCDataEventHandler>(ref this.newOPCDataHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnNewOPCDataEventHandler updated = (IiSwitchSliderXEvents_OnNewOPCDataEventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnNewOPCDataEventHandler>(ref this.newOPCDataHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnNewOPCDataEventHandler handler;
-                IiSwitchSliderXEvents_OnNewOPCDataEventHandler handler2 = this.newOPCDataHandler;
+                IiSwitchSliderXEvents_OnNewOPCDataEventHandler snapshot;
+                IiSwitchSliderXEvents_OnNewOPCDataEventHandler current = this.newOPCDataHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnNewOPCDataEventHandler handler3 = (IiSwitchSliderXEvents_OnNewOPCDataEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnNewOPCDataEventHandler>(ref this.newOPCDataHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnNewOPCDataEventHandler updated = (IiSwitchSliderXEvents_OnNewOPCDataEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnNewOPCDataEventHandler>(ref this.newOPCDataHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1447,27 +1447,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler handler;
-                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler handler2 = this.beforeNewOPCDataHandler;
+                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler snapshot;
+                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler current = this.beforeNewOPCDataHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler handler3 = (IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler>(ref this.beforeNewOPCDataHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler updated = (IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler>(ref this.beforeNewOPCDataHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler handler;
-                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler handler2 = this.beforeNewOPCDataHandler;
+                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler snapshot;
+                IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler current = this.beforeNewOPCDataHandler;
                 do
                 {
-                    handler = handler2;
-                    IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler handler3 = (IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler>(ref this.beforeNewOPCDataHandler, handler3, handler);
+                    snapshot = current;
+                    IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler updated = (IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<IiSwitchSliderXEvents_OnBeforeNewOPCDataEventHandler>(ref this.beforeNewOPCDataHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
@@ -1475,27 +1475,27 @@ namespace AxisDigitalLibrary
         {
             add
             {
-                EventHandler handler;
-                EventHandler handler2 = this.positionChangeFinishedHandler;
+                EventHandler snapshot;
+                EventHandler current = this.positionChangeFinishedHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Combine(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeFinishedHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Combine(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeFinishedHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
             remove
             {
-                EventHandler handler;
-                EventHandler handler2 = this.positionChangeFinishedHandler;
+                EventHandler snapshot;
+                EventHandler current = this.positionChangeFinishedHandler;
                 do
                 {
-                    handler = handler2;
-                    EventHandler handler3 = (EventHandler) Delegate.Remove(handler, value);
-                    handler2 = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeFinishedHandler, handler3, handler);
+                    snapshot = current;
+                    EventHandler updated = (EventHandler) Delegate.Remove(snapshot, value);
+                    current = Interlocked.CompareExchange<EventHandler>(ref this.positionChangeFinishedHandler, updated, snapshot);
                 }
-                while (handler2 != handler);
+                while (current != snapshot);
             }
         }
 
