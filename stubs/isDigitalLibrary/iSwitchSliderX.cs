@@ -2,7 +2,7 @@
 // registered for the wrapper's CLSID, so the ActiveX host stand-in creates it. It draws
 // PositionLabelCount positions with their labels, holds the other properties, and moves Position on
 // a click or an arrow key, raising OnPositionChangeUser, OnPositionChange and OnClick through the
-// connected sinks. Members that no job uses throw NotSupportedException.
+// connected sinks. Members that nothing here calls throw NotSupportedException.
 namespace isDigitalLibrary
 {
     using System;

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports Forms = SCADA.My.MyProject
 
 ''' <summary>
-''' The program's jobs, run through its own forms on one UI thread with the drive stand-in on a pty.
+''' What the program does, run through its own forms on one UI thread with the drive stand-in on a pty.
 ''' </summary>
 <Collection("SCADA")>
 Public Class ScadaTests
